@@ -1,4 +1,4 @@
-Imports BrateLix.RenlaLia
+Imports EvteNix.Code39
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Text
 Imports System.Drawing.Printing
@@ -72,12 +72,14 @@ Public Class MainForm
 
     Private Sub chkAddCheckChar_CheckedChanged(sender As Object, e As EventArgs) Handles chkAddCheckChar.CheckedChanged
         ' The check character changes only the encoded text, so the font is not rebuilt.
+        txtEncodedText.Text = GetBarcode(txtInput.Text)
         Refresh()
     End Sub
 #End Region
 
 #Region " Text change "
     Private Sub txtInput_TextChanged(sender As Object, e As EventArgs) Handles txtInput.TextChanged
+        txtEncodedText.Text = GetBarcode(txtInput.Text)
         Refresh()
     End Sub
 
@@ -89,9 +91,9 @@ Public Class MainForm
         'Use Code39 or Code39check based on form properties
         Dim strBarcode As String = ""
         If chkAddCheckChar.Checked Then
-            strBarcode = Code39Fonts.Code39check(input)
+            strBarcode = New Code39Fonts().Code39Check(input)
         Else
-            strBarcode = Code39Fonts.Code39(input)
+            strBarcode = New Code39Fonts().Code39(input)
         End If
         Return strBarcode
     End Function

@@ -65,7 +65,7 @@ namespace EvteNix
                         using (var ms = new MemoryStream())
                         {
                             ImageFormat format = null;
-                            var fileExtension = imageType.ToLower();
+                            var fileExtension = "." + imageType.ToLower().TrimStart('.');
 
                             if (fileExtension.Equals(".png"))
                             {
