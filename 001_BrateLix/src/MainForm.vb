@@ -16,13 +16,14 @@ Public Class MainForm
         g.TextRenderingHint = TextRenderingHint.AntiAliasGridFit
         Dim strBarcode As String = GetBarcode(txtInput.Text)
         If String.IsNullOrEmpty(strBarcode) Then Exit Sub
-        Dim strformat As New StringFormat
+        Dim strformat As StringFormat = Nothing
         Dim rect As Rectangle = Rectangle.Round(MeasureBarcodeDimensions(g, strBarcode, strformat))
         ' For example, a 642-wide client area and a 300-wide barcode give startX 171.
         Dim startX As Single = (Me.ClientSize.Width - rect.Width) / 2.0F
         ' The barcode is drawn below the group box, which ends at y 137.
         Dim startY As Single = 160
         g.DrawString(strBarcode, m_font, Brushes.Black, startX, startY, strformat)
+        strformat.Dispose()
     End Sub
 
     Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -43,6 +44,8 @@ Public Class MainForm
         AddHandler doc.PrintPage, AddressOf printDlg_PrintPage
         dlg.Document = doc
         dlg.ShowDialog(Me)
+        doc.Dispose()
+        dlg.Dispose()
 
     End Sub
     Private Sub printDlg_PrintPage(sender As Object, ev As System.Drawing.Printing.PrintPageEventArgs)
@@ -127,6 +130,7 @@ Public Class MainForm
         Dim layoutrect As New RectangleF(0.0F, 0.0F, 5000.0F, 5000.0F)
         Dim regions() As Region = g.MeasureCharacterRanges(str, m_font, layoutrect, refStrFormat)
         Dim bounds As RectangleF = regions(0).GetBounds(g)
+        regions(0).Dispose()
         Return bounds
     End Function
 
@@ -145,7 +149,9 @@ Public Class MainForm
         Try
             ' Non-numeric, empty or out-of-range point size text throws here; the message is shown
             ' and the previous m_font stays in use.
+            Dim oldFont As Font = m_font
             m_font = New Font(strFontName, Convert.ToInt32(cboPointSize.Text))
+            If oldFont IsNot Nothing Then oldFont.Dispose()
             txtFontUsed.Text = strFontName
             txtEncodedText.Text = GetBarcode(txtInput.Text) 'Update the display with the GetBarcode text
         Catch ex As Exception

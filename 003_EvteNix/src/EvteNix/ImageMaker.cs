@@ -21,7 +21,7 @@ namespace EvteNix
             using (var font = new Font(sFontWanted, fFontSize))
             {
                 if (!string.Equals(font.Name, sFontWanted, StringComparison.CurrentCultureIgnoreCase))
-                    sData = @"Required font" + sFontWanted + @" is unavailable.\n";
+                    sData = "Required font " + sFontWanted + " is unavailable.\n";
 
                 //Get the drawing area
                 SizeF textSize;
