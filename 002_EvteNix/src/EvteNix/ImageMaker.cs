@@ -6,7 +6,6 @@ using System.IO;
 
 namespace EvteNix
 {
-    //Section #1: font to image conversion:
     internal static class ImageMaker
     {
         /// <summary>
@@ -30,19 +29,19 @@ namespace EvteNix
                     imageText = "条形码ImageMaker ToImageBytes 得到Font对象,FontName:" + fontFamily + " 是 ";
                 }
                 //calculate exact image size:
-                SizeF sz2;
-                using (var sz1 = new Bitmap(1, 1, PixelFormat.Format32bppRgb))
+                SizeF textSize;
+                using (var measureBitmap = new Bitmap(1, 1, PixelFormat.Format32bppRgb))
                 {
-                    sz1.SetResolution(dpi, dpi);
-                    using (var g = Graphics.FromImage(sz1))
+                    measureBitmap.SetResolution(dpi, dpi);
+                    using (var g = Graphics.FromImage(measureBitmap))
                     {
                         g.TextRenderingHint = TextRenderingHint.AntiAliasGridFit;
-                        sz2 = g.MeasureString(imageText, theFont);
+                        textSize = g.MeasureString(imageText, theFont);
                     }
                 }
 
                 //image with accurate size:
-                using (var bmp = new Bitmap((int)sz2.Width, (int)sz2.Height, PixelFormat.Format32bppRgb))
+                using (var bmp = new Bitmap((int)textSize.Width, (int)textSize.Height, PixelFormat.Format32bppRgb))
                 {
                     // Set resolution to the requested DPI
                     bmp.SetResolution(dpi, dpi);
