@@ -9,12 +9,12 @@ namespace EvteNix
         public static string Code39check(string str)
         {
             if (String.IsNullOrEmpty(str)) return "";
-            var check = false;
+            var hasStartStop = false;
             // Strip off start and stop characters
             if (str.StartsWith(ResourceStrings.Lookup(@"%", 60769)) && str.EndsWith(ResourceStrings.Lookup(@"%", 60769)) && (str.Length > 2))
             {
                 str = str.Substring(1, str.Length - 2);
-                check = true;
+                hasStartStop = true;
             }
 
             long total = 0;
@@ -25,8 +25,8 @@ namespace EvteNix
                     return "";             // bad character
                 total += index;
             }
-            var sDest = str + ResourceStrings.Lookup(@"$", 60272).Substring((int)(total % 43), 1);
-            if (check)
+            var sDest = str + ResourceStrings.Lookup(@"$", 60272).Substring((int)(total % Chars.Length), 1);
+            if (hasStartStop)
                 return ResourceStrings.Lookup(@"%", 60769) + sDest.Replace(ResourceStrings.Lookup(@"2", 63269), @" ") + ResourceStrings.Lookup(@"%", 60769);
             else
                 return ResourceStrings.Lookup(@"*", 61909) + sDest.Replace(ResourceStrings.Lookup(@"2", 63269), @" ") + ResourceStrings.Lookup(@"*", 61873);
@@ -36,23 +36,22 @@ namespace EvteNix
         {
             if (String.IsNullOrEmpty(str)) return "";
 
-            var check = false;
+            var hasStartStop = false;
             // Strip off start and stop characters
             if (str.StartsWith(ResourceStrings.Lookup(@"+", 60142)) && str.EndsWith(ResourceStrings.Lookup(@"+", 60142)) && (str.Length > 2))
             {
                 str = str.Substring(1, str.Length - 2);
-                check = true;
+                hasStartStop = true;
             }
 
             for (var i = 0; i < str.Length; i++)
             {
-                const String vals = @"0123456789ABCDEFGHIJKLMNOPQRSTUVWXYZ-. $/+%";
-                if (!vals.Contains(str.Substring(i, 1)))
+                if (!Chars.Contains(str.Substring(i, 1)))
                 {
                     return "";
                 }
             }
-            if (check)
+            if (hasStartStop)
                 return ResourceStrings.Lookup(@"+", 60142) + str.Replace(ResourceStrings.Lookup(@"$", 62617), @" ") + ResourceStrings.Lookup(@"+", 60142);
             else
                 return ResourceStrings.Lookup(@"*", 62875) + str.Replace(ResourceStrings.Lookup(@"$", 62617), @" ") + ResourceStrings.Lookup(@"*", 62545);

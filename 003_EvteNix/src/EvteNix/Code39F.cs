@@ -11,11 +11,11 @@ namespace EvteNix
         {
             if (string.IsNullOrEmpty(sDataIn))
                 return "";
-            var bCode39Active = false;
+            var bHasStartStop = false;
             if (sDataIn.StartsWith(@"*") && sDataIn.EndsWith(@"*") && sDataIn.Length > 2)
             {
                 sDataIn = sDataIn.Substring(1, sDataIn.Length - 2);
-                bCode39Active = true;
+                bHasStartStop = true;
             }
 
             long iSum = 0;
@@ -27,27 +27,27 @@ namespace EvteNix
                 iSum += pos;
             }
 
-            return bCode39Active
-                ? "*" + (sDataIn + Code39Charset.Substring((int) (iSum % 43), 1)).Replace(@" ", "%20") + "*"
-                : "6" + (sDataIn + Code39Charset.Substring((int) (iSum % 43), 1)).Replace(@" ", "%20") + "3";
+            return bHasStartStop
+                ? "*" + (sDataIn + Code39Charset.Substring((int) (iSum % Code39Charset.Length), 1)).Replace(@" ", "%20") + "*"
+                : "6" + (sDataIn + Code39Charset.Substring((int) (iSum % Code39Charset.Length), 1)).Replace(@" ", "%20") + "3";
         }
 
         public static string Code39(string sDataIn)
         {
             if (string.IsNullOrEmpty(sDataIn))
                 return "";
-            var bCode39Active = false;
+            var bHasStartStop = false;
             if (sDataIn.StartsWith(@"*") && sDataIn.EndsWith(@"*") && sDataIn.Length > 2)
             {
                 sDataIn = sDataIn.Substring(1, sDataIn.Length - 2);
-                bCode39Active = true;
+                bHasStartStop = true;
             }
 
             for (var i = 0; i < sDataIn.Length; i ++)
                 if (!Code39Charset.Contains(sDataIn.Substring(i, 1)))
                     return "";
 
-            return bCode39Active
+            return bHasStartStop
                 ? "*" + sDataIn.Replace(@" ", "%20") + "*"
                 : "5" + sDataIn.Replace(@" ", "%20") + "8";
         }

@@ -21,7 +21,7 @@ namespace EvteNix
         {
             if (c < '0' || c > '9')
                 throw new ArgumentException("arg1 is not a digit");
-            return c - 48;
+            return c - '0';
         }
 
         public static bool IsAscii128(int iChar)
