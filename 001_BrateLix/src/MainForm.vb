@@ -41,14 +41,14 @@ Public Class MainForm
     Private Sub btnPrint_Click(sender As Object, e As EventArgs) Handles btnPrint.Click
         Dim dlg As New PrintPreviewDialog
         Dim doc As New PrintDocument
-        AddHandler doc.PrintPage, AddressOf printDlg_PrintPage
+        AddHandler doc.PrintPage, AddressOf doc_PrintPage
         dlg.Document = doc
         dlg.ShowDialog(Me)
         doc.Dispose()
         dlg.Dispose()
 
     End Sub
-    Private Sub printDlg_PrintPage(sender As Object, ev As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub doc_PrintPage(sender As Object, ev As System.Drawing.Printing.PrintPageEventArgs)
         ev.Graphics.DrawString(GetBarcode(txtInput.Text), m_font, Brushes.Black, 100, 100)
         ev.HasMorePages = False
     End Sub
@@ -92,13 +92,11 @@ Public Class MainForm
 #Region " Code 39 "
     Private Function GetBarcode(input As String) As String
         'Use Code39 or Code39check based on form properties
-        Dim strBarcode As String = ""
         If chkAddCheckChar.Checked Then
-            strBarcode = New Code39Fonts().Code39Check(input)
+            Return New Code39Fonts().Code39Check(input)
         Else
-            strBarcode = New Code39Fonts().Code39(input)
+            Return New Code39Fonts().Code39(input)
         End If
-        Return strBarcode
     End Function
     Private Function GetFontName() As String
         Dim fontheight As String = cboFontHeight.Text
@@ -121,10 +119,9 @@ Public Class MainForm
         'Calculate the barcode area so that we can center the barcode within the client area.
         Dim characterRanges(0) As CharacterRange
         characterRanges(0) = New CharacterRange(0, str.Length)
-        Dim strfmt As StringFormat = StringFormat.GenericTypographic
         ' The caller's StringFormat is replaced so the draw uses the same format that was
         ' measured.
-        refStrFormat = strfmt
+        refStrFormat = StringFormat.GenericTypographic
         refStrFormat.SetMeasurableCharacterRanges(characterRanges)
         ' The large layout box keeps long barcodes from wrapping or being cut off while measuring.
         Dim layoutrect As New RectangleF(0.0F, 0.0F, 5000.0F, 5000.0F)
